@@ -105,7 +105,7 @@ Public Class frmMain
       intRetCode = Get_Sys()
       intRetCode = Get_Sys_ORCA2()
       '
-      Me.mnuHelpManual.Enabled = IO.File.Exists(Get_AppPath() & "\manual.pdf")
+      Me.mnuHelpManual.Enabled = IO.File.Exists(Get_AppPath2() & "\manual.pdf")
       '====
       If strORCAIPAddress.Length = 0 Then
         MessageBox.Show("ORCAの接続設定を行って下さい。", "初回起動", MessageBoxButtons.OK, MessageBoxIcon.Information)
