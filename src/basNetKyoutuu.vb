@@ -1,9 +1,9 @@
 Module basNetKyoutuu
-    'ORCA接続設定（設定ファイルの[ORCA]）
+    'ORCA接続設定（設定ファイルの[ORCA]、既定値はGet_Sys_ORCA2）
     Public strORCAIPAddress As String = ""
-    Public strORCAPort As String = "5432"
-    Public strORCADBName As String = "orca"
-    Public strORCAUser As String = "orca"
+    Public strORCAPort As String = ""
+    Public strORCADBName As String = ""
+    Public strORCAUser As String = ""
     Public strORCAPassword As String = ""
 
     'PostgreSQL接続
@@ -62,8 +62,9 @@ Module basNetKyoutuu
 
         If IO.File.Exists(lpFileName) Then
             For Each strLine As String In IO.File.ReadAllLines(lpFileName)
-                If Get_IniSection(strLine) IsNot Nothing Then
-                    strSection = Get_IniSection(strLine)
+                Dim strName As String = Get_IniSection(strLine)
+                If strName IsNot Nothing Then
+                    strSection = strName
                 ElseIf String.Equals(strSection, lpAppName, StringComparison.OrdinalIgnoreCase) AndAlso
                        String.Equals(Get_IniKey(strLine), lpKeyName, StringComparison.OrdinalIgnoreCase) Then
                     strValue = strLine.Substring(strLine.IndexOf("=") + 1).Trim
@@ -91,10 +92,11 @@ Module basNetKyoutuu
         If IO.File.Exists(lpFileName) Then lstLines.AddRange(IO.File.ReadAllLines(lpFileName))
         intEnd = lstLines.Count
         For intLine = 0 To lstLines.Count - 1
-            If Get_IniSection(lstLines(intLine)) IsNot Nothing Then
+            Dim strName As String = Get_IniSection(lstLines(intLine))
+            If strName IsNot Nothing Then
                 '対象セクションの次のセクションで終わり
                 If intSection >= 0 Then intEnd = intLine : Exit For
-                If String.Equals(Get_IniSection(lstLines(intLine)), lpAppName, StringComparison.OrdinalIgnoreCase) Then intSection = intLine
+                If String.Equals(strName, lpAppName, StringComparison.OrdinalIgnoreCase) Then intSection = intLine
             ElseIf intSection >= 0 AndAlso String.Equals(Get_IniKey(lstLines(intLine)), lpKeyName, StringComparison.OrdinalIgnoreCase) Then
                 '既存のキーは値を置き換える
                 lstLines(intLine) = lpKeyName & "=" & lpString
