@@ -37,7 +37,7 @@ Public Class frmMain
     End If
 
     '排他解除
-    intRetCode = Kaijyo_Haita("")
+    intRetCode = Kaijyo_Haita(Nothing)
 
   End Sub
 
@@ -138,7 +138,7 @@ Public Class frmMain
       '
     Catch ex As Exception
       ' Only connection failures set NpgsqlConnOpen to False; other errors are just shown.
-      If ex.Message.IndexOf("接続の確立に失敗") > 0 Then
+      If ex.Message.IndexOf("接続の確立に失敗") >= 0 Then
         Dim strMessage As String
         '
         strMessage = "ORCAに接続できません。"
@@ -217,7 +217,7 @@ Public Class frmMain
       ' The row count is logged before the release, because the grid is not refreshed afterwards.
       intRetCode = Write_LogData("データ検索", "抽出件数=" & Me.dgvData.Rows.Count & "件")
       'データ削除
-      intRetCode = Kaijyo_Haita("")
+      intRetCode = Kaijyo_Haita(Nothing)
       intRetCode = Write_LogData("解除処理終了", "戻り値=" & intRetCode)
     End If
     '
@@ -233,7 +233,7 @@ Public Class frmMain
     Dim strDay1 As String = "", strDay2 As String = ""
     '===============================================================================
     'Function Name : Kaijyo_Haita
-    'Parameter     : strWTermID - ロックするID
+    'Parameter     : strWTermID - ロックするID（Nothing=対象期間の全件）
     'Return        : 0(成功)
     '              : 0以外(エラー詳細はログ)
     'Explanation   : 排他制御をしている解除処理
@@ -242,7 +242,7 @@ Public Class frmMain
     Kaijyo_Haita = 0
     Try
       '検索条件がない場合
-      If strWTermID.Length = 0 Then
+      If strWTermID Is Nothing Then
         '開始・終了
         strDay1 = Me.txtSDay1.Text.Replace("/", "") : strDay2 = Me.txtSDay2.Text.Replace("/", "")
         ' The date range is read from the pickers again at this point, so a bulk release uses the

@@ -158,12 +158,19 @@ Public Class MainTests
         Lock(Today, "ORCA21", 2, "term-b")
         Lock(Today, "ORCA21", 1, "term-a")
         Lock(BeforeMonth, "ORCA22", 1, "term-a")
+        Lock(Today, "ORCA21", 3, "")
         Dim main = StartMain()
         main.cmdSearch.PerformClick()
         main.dgvData.CurrentCell = main.dgvData.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(4).Value = "term-a").Cells(0)
         Answer(Click("Yes"))
         main.cmdDelete.PerformClick()
+        Assert.Equal(":1,term-b:1", Locks())
 
+        ' a row with an empty term ID is released alone, not the whole range
+        main.cmdSearch.PerformClick()
+        main.dgvData.CurrentCell = main.dgvData.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(4).Value = "").Cells(0)
+        Answer(Click("Yes"))
+        main.cmdDelete.PerformClick()
         Assert.Equal("term-b:1", Locks())
     End Sub
 
