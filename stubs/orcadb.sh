@@ -3,7 +3,12 @@
 # PostgreSQL and creates the role orca (password orca), the database orca and the table tbl_lock
 # with the columns the program reads, when they are missing.
 set -euo pipefail
-pg_ctlcluster 15 main status >/dev/null 2>&1 || pg_ctlcluster 15 main start
+# The machine may be starting the cluster at the same time: start it unless it runs, until it takes connections.
+for i in $(seq 30); do
+  pg_isready -q && break
+  pg_ctlcluster 15 main status >/dev/null 2>&1 || pg_ctlcluster 15 main start || true
+  sleep 1
+done
 sql() { runuser -u postgres -- psql -v ON_ERROR_STOP=1 -qtAc "$1" "${2:-postgres}"; }
 [ "$(sql "SELECT 1 FROM pg_roles WHERE rolname='orca'")" = 1 ] || sql "CREATE ROLE orca LOGIN PASSWORD 'orca'"
 [ "$(sql "SELECT 1 FROM pg_database WHERE datname='orca'")" = 1 ] || sql "CREATE DATABASE orca OWNER orca"
